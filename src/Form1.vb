@@ -84,6 +84,9 @@ Public Class Form1
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-
+        OD1.Filter = "MP3 Files (*.mp3) | *.mp3"
+        If OD1.ShowDialog() = DialogResult.OK Then
+            media.currentPlaylist.appendItem(media.newMedia(OD1.FileName))
+        End If
     End Sub
 End Class

@@ -118,4 +118,16 @@ Public Class Form1Tests
         Assert.Equal(seconds + 1200, Position(), 3)
         Assert.Equal(1000, form.HSB.Value)
     End Sub
+
+    <Fact()> Public Sub ApendQueuesTheChosenFileAndCancelAddsNothing()
+        Play(Song("First Song"))
+        For Each name As String In {"Second Song", "Third Song"}
+            Answer("Open", Song(name))
+            form.Button7.PerformClick()
+        Next
+        Answer("Cancel")
+        form.Button7.PerformClick()
+        Dim media As Object = GetType(mp32.Form1).GetField("media", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)
+        Assert.Equal(3, media.currentPlaylist.count)
+    End Sub
 End Class

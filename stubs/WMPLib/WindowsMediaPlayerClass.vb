@@ -1,5 +1,5 @@
 ' Stand-in for Windows Media Player's WMPLib, which only Windows has: it holds only what mp32 calls.
-' It plays no sound; it keeps what a player keeps: the file loaded, the play state
+' It plays no sound; it keeps what a player keeps: the file loaded, the playlist, the play state
 ' and a position in seconds that runs on the clock while playing.
 
 Public Enum WMPPlayState
@@ -16,18 +16,34 @@ Public Class Media
     End Sub
 End Class
 
+Public Class Playlist
+    Friend ReadOnly items As New System.Collections.Generic.List(Of Media)
+
+    Public Sub appendItem(ByVal item As Media)
+        items.Add(item)
+    End Sub
+
+    Public ReadOnly Property count() As Integer
+        Get
+            Return items.Count
+        End Get
+    End Property
+End Class
+
 Public Class WindowsMediaPlayerClass
     Private media As Media
     Private state As WMPPlayState = WMPPlayState.wmppsStopped
     Private position As Double
     Private ReadOnly clock As New System.Diagnostics.Stopwatch
+    Public ReadOnly currentPlaylist As New Playlist
 
     ' Setting URL loads that file and starts playing it; Nothing or "" loads nothing.
     Public WriteOnly Property URL() As String
         Set(ByVal value As String)
             close()
             If value = "" Then Return
-            media = New Media(value)
+            media = newMedia(value)
+            currentPlaylist.appendItem(media)
             play()
         End Set
     End Property
@@ -37,6 +53,10 @@ Public Class WindowsMediaPlayerClass
             Return media
         End Get
     End Property
+
+    Public Function newMedia(ByVal url As String) As Media
+        Return New Media(url)
+    End Function
 
     Public Property currentPosition() As Double
         Get
@@ -64,6 +84,7 @@ Public Class WindowsMediaPlayerClass
 
     Public Sub close()
         media = Nothing
+        currentPlaylist.items.Clear()
         state = WMPPlayState.wmppsStopped
         position = 0
     End Sub
