@@ -36,6 +36,7 @@ Public Class Form1
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         media.URL = n
+        ct = 0
         ' Any exception from reading the track name is shown as a message instead of ending the
         ' program.
         Try
@@ -59,8 +60,8 @@ Public Class Form1
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        ' ct toggles between 0 and 1: 0 means the next press pauses, 1 means it resumes. Only this
-        ' handler changes ct.
+        ' ct toggles between 0 and 1: 0 means the next press pauses, 1 means it resumes. PLAY sets
+        ' it back to 0.
         If ct = 0 Then
             media.pause()
             ct = ct + 1

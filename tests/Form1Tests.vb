@@ -83,6 +83,15 @@ Public Class Form1Tests
         Assert.Equal(held, Position())
         form.Button4.PerformClick()
         Assert.True(Position() > held)
+        ' Paused, then PLAY or STOP, then PLAY: the next press pauses again.
+        For Each other As Button In {form.Button2, form.Button3}
+            form.Button4.PerformClick()
+            other.PerformClick()
+            form.Button2.PerformClick()
+            form.Button4.PerformClick()
+            held = Position()
+            Assert.Equal(held, Position())
+        Next
     End Sub
 
     <Fact()> Public Sub StopPutsThePositionBackTo0()
